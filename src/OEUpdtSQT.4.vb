@@ -7,7 +7,7 @@ Partial Public Class OEUpdtSQT
         Call InitReco()
     End Sub
 
-    Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCopy.Click
         vochno.Text = "**NEW**"
         vochdate.Value = mCurrDate
         sordno.Text = ""

@@ -155,7 +155,7 @@ Partial Public Class OEUpdtSQT
         On Error GoTo 0
     End Sub
 
-    Private Sub cmdPrnt_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdPrnt_Click(sender As System.Object, e As System.EventArgs) Handles cmdPrvw2.Click
         RefrPrnt(2)
     End Sub
 
@@ -248,7 +248,7 @@ Partial Public Class OEUpdtSQT
 
     End Sub
 
-    Private Sub cmdSOrd_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdSOrd_Click(sender As System.Object, e As System.EventArgs) Handles cmdSOrd.Click
         ' The sales order module opens only in browse mode, AddMode 0 or less, so an unsaved
         ' quotation is never linked.
         If AddMode > 0 Then Exit Sub
@@ -310,12 +310,12 @@ Partial Public Class OEUpdtSQT
 
     End Sub
 
-    Private Sub detail_summary_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub detail_summary_TextChanged(sender As Object, e As System.EventArgs) Handles detail_summary.TextChanged
         ' The search is rerun on every text change.
         Call Find_Now()
 
     End Sub
-    Private Sub h_projcode_Click(sender As Object, e As System.EventArgs)
+    Private Sub h_projcode_Click(sender As Object, e As System.EventArgs) Handles h_projcode.Click
         ' Project help works only in add or edit mode. The current text is passed to HelpShow, and
         ' its return value replaces the field.
         If AddMode < 1 Then Exit Sub

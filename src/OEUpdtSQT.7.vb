@@ -1,7 +1,7 @@
 Partial Public Class OEUpdtSQT
     Inherits System.Windows.Forms.Form
 
-    Private Sub projcode_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub projcode_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles projcode.KeyDown
         ' F2 help works only when AddMode is 1 or more; otherwise the key is ignored.
         If AddMode < 1 Then Exit Sub
         If e.KeyCode = Keys.F2 Then
@@ -10,7 +10,7 @@ Partial Public Class OEUpdtSQT
         End If
     End Sub
 
-    Private Sub projcode_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub projcode_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles projcode.LostFocus
         Dim mTable As DataTable
 
         ' Cleared first so a blank, zero or unknown code never keeps the previous project's
@@ -29,7 +29,7 @@ Partial Public Class OEUpdtSQT
         Else
             If Val(Me.projcode.Text) <> 0 And AddMode >= 1 Then
                 MsgBox("Invalid Code, Please re-enter correct one!")
-                Me.corrcode.Focus()
+                Me.projcode.Focus()
             End If
         End If
     End Sub
@@ -37,11 +37,40 @@ Partial Public Class OEUpdtSQT
     Private Sub projcode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
-    Private Sub ShowOutsOnly_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ShowOutsOnly_CheckedChanged(sender As Object, e As EventArgs) Handles ShowOutsOnly.CheckedChanged
         Me.Find_Now()
     End Sub
 
     Private Sub FindGrid_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles FindGrid.CellContentClick
 
+    End Sub
+
+    Private Sub OEUpdtSQT_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        vochtype.Text = "SQT"
+        mCurrDate = Today
+        ' ACCESS holds four flags, each "1" to allow: add, edit, cancel, print.
+        AlowAdd = Mid(sAccess, 1, 1) = "1"
+        AlowEdt = Mid(sAccess, 2, 1) = "1"
+        AlowDel = Mid(sAccess, 3, 1) = "1"
+        AlowPrnt = Mid(sAccess, 4, 1) = "1"
+        detail_summary.Text = "DETAIL"
+        AddMode = VariantType.Empty
+        InitReco()
+    End Sub
+
+    ''' <summary>
+    ''' In view mode CurRec becomes Null when glmast holds the shown number, else Empty; then the
+    ''' form is refreshed and its controls set for the mode.
+    ''' </summary>
+    Private Sub InitReco()
+        If AddMode = VariantType.Empty Then
+            If Val(getitem(dsnCompType, dsnCompStr, "select count(*) from glmast where brancode=@p0 and vochtype=@p1 and vochno=@p2", sBranCode, vochtype.Text, vochno.Text)) > 0 Then
+                CurRec = VariantType.Null
+            Else
+                CurRec = VariantType.Empty
+            End If
+        End If
+        RefrForm()
+        ActiForm()
     End Sub
 End Class
