@@ -12,25 +12,27 @@ Public Class DataGridViewNumericTextBoxColumn
     End Sub
 End Class
 
+''' <summary>
+''' The grid shares one editing text box among its text columns, so the key filter is joined to it
+''' each time a numeric cell begins an edit and acts only while the current cell is numeric.
+''' </summary>
 Public Class DataGridViewNumericTextBoxCell
     Inherits DataGridViewTextBoxCell
 
-    Public Overrides ReadOnly Property EditType As Type
-        Get
-            Return GetType(DataGridViewNumericTextBoxEditingControl)
-        End Get
-    End Property
-End Class
+    Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
+        MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+        RemoveHandler DataGridView.EditingControl.KeyPress, AddressOf EditingControl_KeyPress
+        AddHandler DataGridView.EditingControl.KeyPress, AddressOf EditingControl_KeyPress
+    End Sub
 
-Public Class DataGridViewNumericTextBoxEditingControl
-    Inherits DataGridViewTextBoxEditingControl
-
-    Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
-        Dim column As DataGridViewNumericTextBoxColumn = TryCast(EditingControlDataGridView.Columns(EditingControlDataGridView.CurrentCell.ColumnIndex), DataGridViewNumericTextBoxColumn)
-        Dim pointAllowed As Boolean = column IsNot Nothing AndAlso column.AllowDecimal AndAlso Not Text.Remove(SelectionStart, SelectionLength).Contains(".")
+    Private Shared Sub EditingControl_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+        Dim editor As TextBox = sender
+        Dim grid As DataGridView = CType(editor, IDataGridViewEditingControl).EditingControlDataGridView
+        Dim column As DataGridViewNumericTextBoxColumn = TryCast(grid.Columns(grid.CurrentCell.ColumnIndex), DataGridViewNumericTextBoxColumn)
+        If column Is Nothing Then Exit Sub
+        Dim pointAllowed As Boolean = column.AllowDecimal AndAlso Not editor.Text.Remove(editor.SelectionStart, editor.SelectionLength).Contains(".")
         If Not (Char.IsDigit(e.KeyChar) OrElse Char.IsControl(e.KeyChar) OrElse (e.KeyChar = "."c AndAlso pointAllowed)) Then
             e.Handled = True
         End If
-        MyBase.OnKeyPress(e)
     End Sub
 End Class

@@ -310,7 +310,7 @@ Partial Public Class OEUpdtSQT
 
     End Sub
 
-    Private Sub detail_summary_TextChanged(sender As Object, e As System.EventArgs) Handles detail_summary.TextChanged
+    Private Sub detail_summary_TextChanged(sender As Object, e As System.EventArgs) Handles detail_summary.TextChanged, detail_summary.SelectedIndexChanged
         ' The search is rerun on every text change.
         Call Find_Now()
 

@@ -12,6 +12,8 @@ Public Module Harness
     Public ReadOnly Month As String = Format(Today, "yyMM")
     ''' <summary>The text of each message box answered since the form opened.</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>How many lookup dialogs were answered since the form opened.</summary>
+    Public HelpsUsed As Integer
 
     ''' <summary>Empties the tables and loads the master rows that the tests use.</summary>
     Public Sub ResetData()
@@ -48,6 +50,7 @@ Public Module Harness
     Public Sub OpenForm(ByVal body As Action(Of OEUpdtSQT), Optional ByVal access As String = "1111")
         Dim failure As ExceptionDispatchInfo = Nothing
         Messages.Clear()
+        HelpsUsed = 0
         WhenShown(Of OEUpdtSQT)(Sub(frm)
                                     Try
                                         body(frm)
@@ -101,6 +104,15 @@ Public Module Harness
         box.Focus()
         box.Text = text
         nextBox.Focus()
+    End Sub
+
+    ''' <summary>When the lookup dialog opens, types filter into it and presses key (Enter or Escape).</summary>
+    Public Sub UseHelp(ByVal filter As String, ByVal key As Keys)
+        WhenShown(Of Form)(Sub(help)
+                               HelpsUsed += 1
+                               help.Controls.OfType(Of TextBox)().First().Text = filter
+                               help.GetType().GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(help, New Object() {New Message(), key})
+                           End Sub, "HelpForm")
     End Sub
 
     ''' <summary>Raises a protected event method of a control, as a user's key or click does.</summary>
