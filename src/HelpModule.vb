@@ -46,6 +46,7 @@ Friend Class HelpForm
         Controls.Add(HelpGrid)
         Controls.Add(FindText)
         HelpGrid.DataSource = rows.DefaultView
+        ActiveControl = FindText
     End Sub
 
     Private Sub FindText_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FindText.TextChanged

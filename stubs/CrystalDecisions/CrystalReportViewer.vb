@@ -12,7 +12,7 @@ Namespace Windows.Forms
         Inherits Global.System.Windows.Forms.UserControl
 
         Private ReadOnly parameters As New ListBox With {.Dock = DockStyle.Top}
-        Private ReadOnly rows As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True}
+        Private ReadOnly rows As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False}
         Private mReportSource As Object
 
         Public Property ShowGotoPageButton As Boolean

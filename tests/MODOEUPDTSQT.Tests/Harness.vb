@@ -14,6 +14,7 @@ Public Module Harness
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>How many lookup dialogs were answered since the form opened.</summary>
     Public HelpsUsed As Integer
+    Private ReadOnly Timers As New List(Of Timer)
 
     ''' <summary>Empties the tables and loads the master rows that the tests use.</summary>
     Public Sub ResetData()
@@ -61,12 +62,16 @@ Public Module Harness
                                 End Sub)
         Dim main As New ModuleMain
         main.Execute("<CTYPE>Npgsql</CTYPE><CSTR>" & Connection & "</CSTR><CID>1</CID><BID>1</BID><UID>ADMIN</UID><MDES>Sales Quotation</MDES><FPAR></FPAR><YID>1</YID><ACCESS>" & access & "</ACCESS><LINKBRAN>1</LINKBRAN><LINKDOC></LINKDOC>", "FORM")
+        ' A window that a failing test left unanswered must not be answered in the next test.
+        Timers.ForEach(Sub(timer) timer.Dispose())
+        Timers.Clear()
         If failure IsNot Nothing Then failure.Throw()
     End Sub
 
     ''' <summary>Runs action on the first shown form of type T (and name, if given) as soon as one is open.</summary>
     Public Sub WhenShown(Of T As Form)(ByVal action As Action(Of T), Optional ByVal name As String = Nothing)
         Dim timer As New Timer With {.Interval = 20}
+        Timers.Add(timer)
         AddHandler timer.Tick, Sub()
                                    Dim frm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (name Is Nothing OrElse f.Name = name))
                                    If frm Is Nothing Then Return
@@ -80,6 +85,7 @@ Public Module Harness
     Public Sub Answer(ByVal ParamArray buttons() As String)
         Dim pending As New Queue(Of String)(buttons)
         Dim timer As New Timer With {.Interval = 20}
+        Timers.Add(timer)
         AddHandler timer.Tick, Sub()
                                    Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
                                    If box Is Nothing Then Return
