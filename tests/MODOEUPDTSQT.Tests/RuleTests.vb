@@ -128,8 +128,9 @@ Public Class RuleTests
         SeedQuotation(2, "C002", "ITM2")
         OpenForm(Sub(frm)
                      frm.TabControl1.SelectedTab = frm.TabPage2
-                     For Each filter As TextBox In {frm.FindItem, frm.finditemcode, frm.Findacctcode, frm.findvochno}
-                         filter.Text = If(filter Is frm.FindItem, "Copper", If(filter Is frm.finditemcode, "ITM2", If(filter Is frm.Findacctcode, "C002", "0002")))
+                     Dim filters As New Dictionary(Of TextBox, String) From {{frm.FindItem, "Copper"}, {frm.finditemcode, "ITM2"}, {frm.Findacctcode, "C002"}, {frm.findvochno, "0002"}}
+                     For Each filter As TextBox In filters.Keys
+                         filter.Text = filters(filter)
                          Dim found As DataView = frm.FindGrid.DataSource
                          Assert.Equal(1, found.Count)
                          Assert.Equal(Month & "0002", found(0)("DocumentNo"))
