@@ -41,9 +41,9 @@ Public Module DBFunctions
     End Function
 
     ''' <summary>"" when the statement ran, else the error's text.</summary>
-    Public Function exec_sql(ByVal type As String, ByVal str As String, ByVal query As String) As String
+    Public Function exec_sql(ByVal type As String, ByVal str As String, ByVal query As String, ByVal ParamArray values() As Object) As String
         Try
-            Using cmd As DbCommand = NewCommand(type, str, query, New Object() {}), conn As DbConnection = cmd.Connection
+            Using cmd As DbCommand = NewCommand(type, str, query, values), conn As DbConnection = cmd.Connection
                 cmd.ExecuteNonQuery()
             End Using
             Return ""

@@ -30,9 +30,11 @@ Partial Public Class OEUpdtSQT
             tstaxamnt.Text = 0
 
             remarks.Text = ""
+            refno.Text = ""
             spterms.Text = ""
             userid.Text = sUserId
             projdesc.Text = ""
+            projcode.Text = ""
 
             sordno.Text = ""
 

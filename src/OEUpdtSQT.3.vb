@@ -88,16 +88,16 @@ Partial Public Class OEUpdtSQT
         If Len(Trim(mErrMessage)) <= 0 Then
             mQuery = "Update glmast Set "
             mQuery = mQuery & "vochdate='" & Format(vochdate.Value, sDtFmtSave).ToString & "',"
-            mQuery = mQuery & "corrcode='" & corrcode.Text & "',"
-            mQuery = mQuery & "prtyname='" & custname.Text & "',"
-            mQuery = mQuery & "custname='" & custname.Text & "',"
-            mQuery = mQuery & "address='" & address.Text & "',"
-            mQuery = mQuery & "contpers='" & Trim(contpers.Text) & "',"
-            mQuery = mQuery & "telno='" & telno.Text & "',"
-            mQuery = mQuery & "emailid='" & emailid.Text & "',"
+            mQuery = mQuery & "corrcode=@p0,"
+            mQuery = mQuery & "prtyname=@p1,"
+            mQuery = mQuery & "custname=@p1,"
+            mQuery = mQuery & "address=@p2,"
+            mQuery = mQuery & "contpers=@p3,"
+            mQuery = mQuery & "telno=@p4,"
+            mQuery = mQuery & "emailid=@p5,"
             mQuery = mQuery & "itemctrlcode='" & sItemCtrlCode & "',"
 
-            mQuery = mQuery & "spterms='" & Trim(spterms.Text) & "',"
+            mQuery = mQuery & "spterms=@p6,"
             mQuery = mQuery & "remarks='" & Replace(remarks.Text, "'", "") & "',"
             mQuery = mQuery & "refno='" & Replace(refno.Text, "'", "") & "',"
             mQuery = mQuery & "refdate='" & Format(vochdate.Value, sDtFmtSave).ToString & "',"
@@ -109,7 +109,7 @@ Partial Public Class OEUpdtSQT
             mQuery = mQuery & "updtuser='" & sUserId & "',"
             mQuery = mQuery & "updtdate='" & Format(Now, sDtFmtSaveTm) & "' "
             mQuery = mQuery & "where brancode=" & sBranCode & " and vochtype='" & vochtype.Text & "' and vochno='" & vochno.Text & "' "
-            mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
+            mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery, corrcode.Text, custname.Text, address.Text, Trim(contpers.Text), telno.Text, emailid.Text, Trim(spterms.Text))
             If Len(Trim(mErrMessage)) > 0 Then
                 Call MsgBox(mErrMessage)
                 Exit Sub
@@ -159,23 +159,23 @@ Partial Public Class OEUpdtSQT
                     If IsDBNull(DataGridView1.Rows(J).Cells("locacode").Value) Then
                         mQuery = mQuery & "locacode='01',"
                     Else
-                        mQuery = mQuery & "locacode='" & DataGridView1.Rows(J).Cells("locacode").Value & "',"
+                        mQuery = mQuery & "locacode=@p0,"
                     End If
 
                     If IsDBNull(DataGridView1.Rows(J).Cells("itemcode").Value) Then
                         mQuery = mQuery & "itemcode='',"
                     Else
-                        mQuery = mQuery & "itemcode='" & DataGridView1.Rows(J).Cells("itemcode").Value & "',"
+                        mQuery = mQuery & "itemcode=@p1,"
                     End If
                     If IsDBNull(DataGridView1.Rows(J).Cells("itemdesc").Value) Then
                         mQuery = mQuery & "itemdesc='',"
                     Else
-                        mQuery = mQuery & "itemdesc='" & DataGridView1.Rows(J).Cells("itemdesc").Value & "',"
+                        mQuery = mQuery & "itemdesc=@p2,"
                     End If
                     If IsDBNull(DataGridView1.Rows(J).Cells("itemdesc").Value) Then
                         mQuery = mQuery & "remarks='',"
                     Else
-                        mQuery = mQuery & "remarks='" & DataGridView1.Rows(J).Cells("itemdesc").Value & "',"
+                        mQuery = mQuery & "remarks=@p2,"
                     End If
                     If IsDBNull(DataGridView1.Rows(J).Cells("qty").Value) Then
                         mQuery = mQuery & "qty=0,"
@@ -186,7 +186,7 @@ Partial Public Class OEUpdtSQT
                     If IsDBNull(DataGridView1.Rows(J).Cells("pkngunit").Value) Then
                         mQuery = mQuery & "pkngunit='',"
                     Else
-                        mQuery = mQuery & "pkngunit='" & DataGridView1.Rows(J).Cells("pkngunit").Value & "',"
+                        mQuery = mQuery & "pkngunit=@p3,"
                     End If
                     If IsDBNull(DataGridView1.Rows(J).Cells("rate").Value) Then
                         mQuery = mQuery & "rate=0,"
@@ -266,7 +266,7 @@ Partial Public Class OEUpdtSQT
                     mQuery = mQuery & "where brancode=" & sBranCode & " and vochtype='" & Trim(vochtype.Text) & "' "
                     mQuery = mQuery & "and vochno='" & Trim(vochno.Text) & "' "
                     mQuery = mQuery & "and tranno=" & mtranno & " "
-                    mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
+                    mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery, DataGridView1.Rows(J).Cells("locacode").Value & "", DataGridView1.Rows(J).Cells("itemcode").Value & "", DataGridView1.Rows(J).Cells("itemdesc").Value & "", DataGridView1.Rows(J).Cells("pkngunit").Value & "")
                     If Len(Trim(mErrMessage)) > 0 Then
                         Call MsgBox(mErrMessage & " {" & mQuery & "}")
                         Exit Sub

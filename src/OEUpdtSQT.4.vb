@@ -102,16 +102,19 @@ Partial Public Class OEUpdtSQT
                 corrdesc.Text = Trim(DT_1.Rows(0)("acctdesc"))
             End If
             custname.Text = Trim(corrdesc.Text)
-            ' NULL columns leave the existing address, phone and email text as they were.
+            ' NULL columns blank the address, phone and email, so none stays from the previous customer.
             If IsDBNull(DT_1.Rows(0)("address")) = True Then
+                address.Text = ""
             Else
                 address.Text = Trim(DT_1.Rows(0)("address"))
             End If
             If IsDBNull(DT_1.Rows(0)("telno")) = True Then
+                telno.Text = ""
             Else
                 telno.Text = Trim(DT_1.Rows(0)("telno"))
             End If
             If IsDBNull(DT_1.Rows(0)("emailid")) = True Then
+                emailid.Text = ""
             Else
                 emailid.Text = Trim(DT_1.Rows(0)("emailid"))
             End If

@@ -176,10 +176,10 @@ Partial Public Class OEUpdtSQT
         TabControl1.SelectedTab = TabPage1
         Dim strSQL As String
         Me.Cursor = Cursors.AppStarting
-        strSQL = "select '" & sCompName & "' as distname,"
-        strSQL += "'" & sCompaddr & "' as distaddr,'" & sComptelno & "' as disttel,"
-        strSQL += "'' as url,'" & sCompemailid & "' as emailid,"
-        strSQL += "'" & sCompgstno & "' as sregno,'" & sCompntnno & "' as ntnno,"
+        strSQL = "select @p0 as distname,"
+        strSQL += "@p1 as distaddr,@p2 as disttel,"
+        strSQL += "'' as url,@p3 as emailid,"
+        strSQL += "@p4 as sregno,@p5 as ntnno,"
         strSQL += "a.vochtype,a.vochno,a.vochdate,a.refno,a.refdate,"
         strSQL += "'" & Replace(Trim(custname.Text), "'", "''") & "' as PrtyName,"
         strSQL += "'" & Replace(Trim(address.Text), "'", "''") & "' as PrtyAddr,'" & Replace(Trim(telno.Text), "'", "''") & "' as PrtyTel,' ' as PrtyGST,"
@@ -201,7 +201,7 @@ Partial Public Class OEUpdtSQT
         strSQL += "and a.vochno='" & Replace(vochno.Text, "'", "''") & "' "
         Dim RptDset As New DataTable("RptTable")
 
-        RptDset = getdata(dsnCompType, dsnCompStr, strSQL)
+        RptDset = getdata(dsnCompType, dsnCompStr, strSQL, sCompName & "", sCompaddr & "", sComptelno & "", sCompemailid & "", sCompgstno & "", sCompntnno & "")
         ' The cursor is restored before the message so the form is not left showing a busy cursor.
         If RptDset.Rows.Count <= 0 Then
             Me.Cursor = Cursors.Default
@@ -233,7 +233,9 @@ Partial Public Class OEUpdtSQT
             .CrystalReportViewer1.ReportSource = rptDoc
             ' ShowDialog blocks this form until the viewer is closed.
             .ShowDialog()
+            .Dispose()
         End With
+        rptDoc.Dispose()
     End Sub
 
     Private Sub corrcode_TextChanged(sender As Object, e As System.EventArgs) Handles corrcode.TextChanged

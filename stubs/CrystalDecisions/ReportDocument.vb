@@ -3,6 +3,7 @@
 Namespace CrystalReports.Engine
 
     Public Class ReportDocument
+        Inherits System.ComponentModel.Component
         Friend DataSource As DataTable
         Friend ReadOnly ParameterValues As New SortedDictionary(Of Integer, Object)
 

@@ -18,8 +18,14 @@ Public Class JobTests
 
     <Fact>
     Public Sub NewStartsAQuotationWithTodayAndDefaultTerms()
+        SeedQuotation(1, "C001", "ITM1")
+        Run("update glmast set projcode=7, refno='R-1'")
         OpenForm(Sub(frm)
+                     frm.cmdNext.PerformClick()
+                     Assert.Equal("7", frm.projcode.Text)
                      frm.cmdNew.PerformClick()
+                     Assert.Equal("", frm.projcode.Text)
+                     Assert.Equal("", frm.refno.Text)
                      Assert.Equal("**NEW**", frm.vochno.Text)
                      Assert.Equal(Today, frm.vochdate.Value.Date)
                      Assert.Equal("Valid 30 days", frm.spterms.Text)
@@ -77,17 +83,20 @@ Public Class JobTests
                      TypeAndLeave(frm.corrcode, "C001", frm.custname)
                      frm.BAdd.PerformClick()
                      TypeCell(frm, 0, "itemcode", "ITM1")
+                     TypeCell(frm, 0, "itemdesc", "6' pipe")
                      TypeCell(frm, 0, "qty", "2")
                      TypeCell(frm, 0, "rate", "5")
+                     frm.custname.Text = "O'Brien"
                      frm.cmdSav.PerformClick()
                      Assert.Equal(Month & "0001", frm.vochno.Text)
                      Assert.False(frm.cmdSav.Enabled)
-                     Assert.Equal("Blue Corp", frm.custname.Text)
+                     Assert.Equal("O'Brien", frm.custname.Text)
                      Assert.Equal(1, frm.DataGridView1.Rows.Count)
                  End Sub)
         Dim head As DataTable = Query("select corrcode, entruser from glmast")
         Assert.Equal("C001", head.Rows(0)("corrcode"))
         Assert.Equal("ADMIN", head.Rows(0)("entruser"))
+        Assert.Equal("6' pipe", Query("select itemdesc from ictran").Rows(0)(0))
         Assert.Equal(10D, CDec(Query("select netamnt from ictran where vochno='" & Month & "0001' and tranno=1").Rows(0)(0)))
     End Sub
 
@@ -193,6 +202,7 @@ Public Class JobTests
     <Fact>
     Public Sub PrintOpensTheReportWindowWithEachLayout()
         SeedQuotation(1, "C001", "ITM1")
+        Run("update adsetup set compname='O''Neil Trading'")
         Dim layouts As New List(Of String)
         OpenForm(Sub(frm)
                      frm.cmdNext.PerformClick()
