@@ -98,8 +98,8 @@ Partial Public Class OEUpdtSQT
             mQuery = mQuery & "itemctrlcode='" & sItemCtrlCode & "',"
 
             mQuery = mQuery & "spterms=@p6,"
-            mQuery = mQuery & "remarks='" & Replace(remarks.Text, "'", "") & "',"
-            mQuery = mQuery & "refno='" & Replace(refno.Text, "'", "") & "',"
+            mQuery = mQuery & "remarks=@p7,"
+            mQuery = mQuery & "refno=@p8,"
             mQuery = mQuery & "refdate='" & Format(vochdate.Value, sDtFmtSave).ToString & "',"
             mQuery = mQuery & "projcode=" & Val(projcode.Text) & ","
 
@@ -109,7 +109,7 @@ Partial Public Class OEUpdtSQT
             mQuery = mQuery & "updtuser='" & sUserId & "',"
             mQuery = mQuery & "updtdate='" & Format(Now, sDtFmtSaveTm) & "' "
             mQuery = mQuery & "where brancode=" & sBranCode & " and vochtype='" & vochtype.Text & "' and vochno='" & vochno.Text & "' "
-            mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery, corrcode.Text, custname.Text, address.Text, Trim(contpers.Text), telno.Text, emailid.Text, Trim(spterms.Text))
+            mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery, corrcode.Text, custname.Text, address.Text, Trim(contpers.Text), telno.Text, emailid.Text, Trim(spterms.Text), remarks.Text, refno.Text)
             If Len(Trim(mErrMessage)) > 0 Then
                 Call MsgBox(mErrMessage)
                 Exit Sub

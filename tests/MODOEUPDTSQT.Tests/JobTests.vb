@@ -87,14 +87,18 @@ Public Class JobTests
                      TypeCell(frm, 0, "qty", "2")
                      TypeCell(frm, 0, "rate", "5")
                      frm.custname.Text = "O'Brien"
+                     frm.remarks.Text = "Client's PO"
+                     frm.refno.Text = "R'2"
                      frm.cmdSav.PerformClick()
                      Assert.Equal(Month & "0001", frm.vochno.Text)
                      Assert.False(frm.cmdSav.Enabled)
                      Assert.Equal("O'Brien", frm.custname.Text)
                      Assert.Equal(1, frm.DataGridView1.Rows.Count)
                  End Sub)
-        Dim head As DataTable = Query("select corrcode, entruser from glmast")
+        Dim head As DataTable = Query("select corrcode, entruser, remarks, refno from glmast")
         Assert.Equal("C001", head.Rows(0)("corrcode"))
+        Assert.Equal("Client's PO", head.Rows(0)("remarks"))
+        Assert.Equal("R'2", head.Rows(0)("refno"))
         Assert.Equal("ADMIN", head.Rows(0)("entruser"))
         Assert.Equal("6' pipe", Query("select itemdesc from ictran").Rows(0)(0))
         Assert.Equal(10D, CDec(Query("select netamnt from ictran where vochno='" & Month & "0001' and tranno=1").Rows(0)(0)))
