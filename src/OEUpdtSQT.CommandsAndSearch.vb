@@ -2,8 +2,8 @@ Partial Public Class OEUpdtSQT
     Inherits System.Windows.Forms.Form
 
     Private Sub cmdrev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRev.Click
-        CurRec = VariantType.Empty
-        AddMode = VariantType.Empty
+        CurRec = 0
+        AddMode = 0
         Call InitReco()
     End Sub
 
@@ -11,9 +11,8 @@ Partial Public Class OEUpdtSQT
         vochno.Text = "**NEW**"
         vochdate.Value = mCurrDate
         sordno.Text = ""
-        CurRec = VariantType.Empty
-        ' VariantType.Null is 1, which passes the AddMode < 1 checks and opens the form for entry.
-        AddMode = VariantType.Null
+        CurRec = 0
+        AddMode = 1
         Call ActiForm()
     End Sub
 
@@ -33,8 +32,7 @@ Partial Public Class OEUpdtSQT
         vochno1 = IIf(IsDBNull(DT_1.Rows(0)("vochno")) = True, "", DT_1.Rows(0)("vochno"))
         If Len(Trim(vochno1)) <> 0 Then
             vochno.Text = vochno1
-            ' VariantType.Empty is 0, which the AddMode < 1 checks treat as view mode.
-            AddMode = VariantType.Empty
+            AddMode = 0
             Call InitReco()
         End If
     End Sub
@@ -52,7 +50,7 @@ Partial Public Class OEUpdtSQT
         vochno1 = IIf(IsDBNull(DT_1.Rows(0)("vochno")) = True, "", DT_1.Rows(0)("vochno"))
         If Len(Trim(vochno1)) <> 0 Then
             vochno.Text = vochno1
-            AddMode = VariantType.Empty
+            AddMode = 0
             Call InitReco()
         End If
     End Sub
@@ -271,7 +269,7 @@ Partial Public Class OEUpdtSQT
             If Len(Trim(vnumb)) <> 0 Then
                 vochno.Text = vnumb
                 ' A found quotation always opens in view mode.
-                AddMode = VariantType.Empty
+                AddMode = 0
                 TabControl1.SelectedTab = TabPage1
                 Call InitReco()
             End If

@@ -54,20 +54,20 @@ Partial Public Class OEUpdtSQT
         AlowDel = Mid(sAccess, 3, 1) = "1"
         AlowPrnt = Mid(sAccess, 4, 1) = "1"
         detail_summary.Text = "DETAIL"
-        AddMode = VariantType.Empty
+        AddMode = 0
         InitReco()
     End Sub
 
     ''' <summary>
-    ''' In view mode CurRec becomes Null when glmast holds the shown number, else Empty; then the
+    ''' In view mode CurRec becomes 1 when glmast holds the shown number, else 0; then the
     ''' form is refreshed and its controls set for the mode.
     ''' </summary>
     Private Sub InitReco()
-        If AddMode = VariantType.Empty Then
+        If AddMode = 0 Then
             If Val(getitem(dsnCompType, dsnCompStr, "select count(*) from glmast where brancode=@p0 and vochtype=@p1 and vochno=@p2", sBranCode, vochtype.Text, vochno.Text)) > 0 Then
-                CurRec = VariantType.Null
+                CurRec = 1
             Else
-                CurRec = VariantType.Empty
+                CurRec = 0
             End If
         End If
         RefrForm()

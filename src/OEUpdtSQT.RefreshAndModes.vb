@@ -9,10 +9,10 @@ Partial Public Class OEUpdtSQT
         Dim varr() As String
 
         ' Fields are cleared and reloaded in view mode and for a new record. When editing an
-        ' existing record (AddMode Null, CurRec above zero), this block is skipped so typed values
+        ' existing record (AddMode 1, CurRec above zero), this block is skipped so typed values
         ' survive, but the lookups and grid below still run.
-        If AddMode = VariantType.Empty Or _
-            (AddMode = VariantType.Null And CurRec = VariantType.Empty) Then
+        If AddMode = 0 Or _
+            (AddMode = 1 And CurRec = 0) Then
             isCancel.Visible = False
             txtMessage.Text = ""
 
@@ -41,7 +41,7 @@ Partial Public Class OEUpdtSQT
             ' A new record gets the placeholder number, today's date and the default terms from
             ' adsetup. A loaded record is read back from glmast by branch, type and number.
             If CurRec <= 0 Then
-                If AddMode = VariantType.Null Then
+                If AddMode = 1 Then
                     vochno.Text = "**NEW**"
                     vochdate.Value = mCurrDate
                     mnpterms = ""
@@ -156,7 +156,7 @@ Partial Public Class OEUpdtSQT
         projdesc.Enabled = AddMode >= 1
         ButtRefr()
 
-        If AddMode = VariantType.Empty Then
+        If AddMode = 0 Then
             Panel1.Enabled = True
             Panel1.BackColor = Color.LightGray
         Else
@@ -191,7 +191,7 @@ Partial Public Class OEUpdtSQT
         cmdSOrd.Enabled = False
 
 
-        If AddMode = VariantType.Empty Then
+        If AddMode = 0 Then
             cmdNew.Enabled = AlowAdd
             ' Edit and cancel need the right, a loaded record, and a document that is not already
             ' cancelled.
@@ -231,9 +231,9 @@ Partial Public Class OEUpdtSQT
         TabControl1.SelectedTab = TabPage1
         ' New does nothing unless the form is in view mode. CurRec is reset so RefrForm treats the
         ' record as new.
-        If AddMode = VariantType.Empty Then
-            AddMode = VariantType.Null
-            CurRec = VariantType.Empty
+        If AddMode = 0 Then
+            AddMode = 1
+            CurRec = 0
             InitReco()
         Else
 
@@ -242,8 +242,8 @@ Partial Public Class OEUpdtSQT
     Private Sub cmdEdt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdt.Click
         TabControl1.SelectedTab = TabPage1
         ' CurRec is kept, so edit mode works on the record already shown.
-        If AddMode = VariantType.Empty Then
-            AddMode = VariantType.Null
+        If AddMode = 0 Then
+            AddMode = 1
         End If
         ActiForm()
     End Sub
@@ -251,10 +251,10 @@ Partial Public Class OEUpdtSQT
         Dim script As Object
 
         TabControl1.SelectedTab = TabPage1
-        If AddMode = VariantType.Empty Then
+        If AddMode = 0 Then
             script = MsgBox("Are You Sure, Cancel this document ?", vbYesNo, "Question")
             If script = vbYes Then
-                misErrors = VariantType.Empty
+                misErrors = 0
                 mErrMessage = ""
                 ' The document is marked cancelled, not deleted, in ictran, then gltran, then
                 ' glmast. Each update runs only if the one before returned an empty message, so
@@ -287,8 +287,8 @@ Partial Public Class OEUpdtSQT
                     ' The number is cleared and the form goes back to view mode with no record
                     ' loaded before InitReco runs.
                     vochno.Text = ""
-                    AddMode = VariantType.Empty
-                    CurRec = VariantType.Empty
+                    AddMode = 0
+                    CurRec = 0
                     InitReco()
 
                 End If

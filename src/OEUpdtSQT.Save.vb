@@ -37,7 +37,7 @@ Partial Public Class OEUpdtSQT
         misErrors = 0
 
         If misErrors <= 0 And IsDBNull(vochdate.Value) Then
-            Dim iresult As VariantType = MsgBox("Date not properly entered!", vbOKOnly, "WARNING")
+            MsgBox("Date not properly entered!", vbOKOnly, "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors > 0 Then
@@ -77,7 +77,7 @@ Partial Public Class OEUpdtSQT
             mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
             If Len(Trim(mErrMessage)) <= 0 Then
                 'It has been inserted successfully
-                CurRec = vbNull
+                CurRec = 1
             Else
                 Call MsgBox(mErrMessage & " {" & mQuery & "}")
                 Exit Sub
@@ -317,8 +317,8 @@ Partial Public Class OEUpdtSQT
             MsgBox("Saving Failed ...... " & Trim(mErrMessage))
         Else
             mCurrDate = vochdate.Value
-            AddMode = vbEmpty
-            CurRec = vbNull
+            AddMode = 0
+            CurRec = 1
             RefrForm()
             ActiForm()
         End If

@@ -106,16 +106,16 @@ Partial Public Class OEUpdtSQT
     Friend WithEvents ShowOutsOnly As System.Windows.Forms.CheckBox
 
     ''' <summary>
-    ''' VariantType is an Integer-backed enumeration, so these fields hold only whole numbers and
-    ''' each starts at 0 (VariantType.Empty) until assigned.
+    ''' AddMode is 0 in view mode and 1 while adding or editing; CurRec is 1 while a saved quotation
+    ''' is shown, else 0. Each starts at 0 until assigned.
     ''' </summary>
-    Dim ActiInit As VariantType
-    Dim CurRec As VariantType
-    Dim AddMode As VariantType
-    Dim misErrors As VariantType
+    Dim ActiInit As Integer
+    Dim CurRec As Integer
+    Dim AddMode As Integer
+    Dim misErrors As Integer
     Dim mQuery As String
-    Dim MaxCode As VariantType
-    Dim CurrCode As VariantType
+    Dim MaxCode As Integer
+    Dim CurrCode As Integer
     ''' <summary>
     ''' Starts at 0 until assigned.
     ''' </summary>

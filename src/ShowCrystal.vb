@@ -10,7 +10,7 @@ Imports CrystalDecisions.Shared
 ''' Report preview window; the viewer is configured on Load before CallReport runs.
 ''' </summary>
 Public Class ShowCrystal
-    Dim misErrors As VariantType
+    Dim misErrors As Integer
     Dim mQuery As String
     Dim mErrMessage As String
 
