@@ -9,10 +9,10 @@ Public Module DBFunctions
     Public dsnCompType As String
     Public dsnCompStr As String
 
-    Private Function NewCommand(ByVal type As String, ByVal str As String, ByVal query As String, ByVal values() As Object) As DbCommand
-        Dim factory As DbProviderFactory = DbProviderFactories.GetFactory(type)
+    Private Function NewCommand(ByVal providerName As String, ByVal connectionString As String, ByVal query As String, ByVal values() As Object) As DbCommand
+        Dim factory As DbProviderFactory = DbProviderFactories.GetFactory(providerName)
         Dim conn As DbConnection = factory.CreateConnection()
-        conn.ConnectionString = str
+        conn.ConnectionString = connectionString
         conn.Open()
         Dim cmd As DbCommand = conn.CreateCommand()
         cmd.CommandText = query
@@ -25,25 +25,25 @@ Public Module DBFunctions
         Return cmd
     End Function
 
-    Public Function getdata(ByVal type As String, ByVal str As String, ByVal query As String, ByVal ParamArray values() As Object) As DataTable
+    Public Function getdata(ByVal providerName As String, ByVal connectionString As String, ByVal query As String, ByVal ParamArray values() As Object) As DataTable
         Dim table As New DataTable
-        Using cmd As DbCommand = NewCommand(type, str, query, values), conn As DbConnection = cmd.Connection
+        Using cmd As DbCommand = NewCommand(providerName, connectionString, query, values), conn As DbConnection = cmd.Connection
             table.Load(cmd.ExecuteReader())
         End Using
         Return table
     End Function
 
     ''' <summary>The first column of the first row, or "" when there is no row or it is null.</summary>
-    Public Function getitem(ByVal type As String, ByVal str As String, ByVal query As String, ByVal ParamArray values() As Object) As String
-        Using cmd As DbCommand = NewCommand(type, str, query, values), conn As DbConnection = cmd.Connection
+    Public Function getitem(ByVal providerName As String, ByVal connectionString As String, ByVal query As String, ByVal ParamArray values() As Object) As String
+        Using cmd As DbCommand = NewCommand(providerName, connectionString, query, values), conn As DbConnection = cmd.Connection
             Return cmd.ExecuteScalar() & ""
         End Using
     End Function
 
     ''' <summary>"" when the statement ran, else the error's text.</summary>
-    Public Function exec_sql(ByVal type As String, ByVal str As String, ByVal query As String, ByVal ParamArray values() As Object) As String
+    Public Function exec_sql(ByVal providerName As String, ByVal connectionString As String, ByVal query As String, ByVal ParamArray values() As Object) As String
         Try
-            Using cmd As DbCommand = NewCommand(type, str, query, values), conn As DbConnection = cmd.Connection
+            Using cmd As DbCommand = NewCommand(providerName, connectionString, query, values), conn As DbConnection = cmd.Connection
                 cmd.ExecuteNonQuery()
             End Using
             Return ""
@@ -52,8 +52,8 @@ Public Module DBFunctions
         End Try
     End Function
 
-    Public Function check_tranexist(ByVal type As String, ByVal str As String, ByVal table As String, ByVal condition As String) As Boolean
-        Return Val(getitem(type, str, "select count(*) from " & table & " where " & condition)) > 0
+    Public Function check_tranexist(ByVal providerName As String, ByVal connectionString As String, ByVal table As String, ByVal condition As String) As Boolean
+        Return Val(getitem(providerName, connectionString, "select count(*) from " & table & " where " & condition)) > 0
     End Function
 
     ''' <summary>The next vochsuff of this branch, document type and prefix; 1 for the first.</summary>

@@ -7,7 +7,7 @@ Partial Public Class OEUpdtSQT
         Call InitReco()
     End Sub
 
-    Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCopy.Click
+    Private Sub cmdCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCopy.Click
         vochno.Text = "**NEW**"
         vochdate.Value = mCurrDate
         sordno.Text = ""
@@ -302,7 +302,7 @@ Partial Public Class OEUpdtSQT
         Find_Now()
     End Sub
 
-    Private Sub OEUpdtSLS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub OEUpdtSQT_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         On Error Resume Next
 
         On Error GoTo 0

@@ -155,11 +155,11 @@ Partial Public Class OEUpdtSQT
         On Error GoTo 0
     End Sub
 
-    Private Sub cmdPrnt_Click(sender As System.Object, e As System.EventArgs) Handles cmdPrvw2.Click
+    Private Sub cmdPrvw2_Click(sender As System.Object, e As System.EventArgs) Handles cmdPrvw2.Click
         RefrPrnt(2)
     End Sub
 
-    Private Sub cmdPrvw_Click(sender As System.Object, e As System.EventArgs) Handles cmdPrvw1.Click
+    Private Sub cmdPrvw1_Click(sender As System.Object, e As System.EventArgs) Handles cmdPrvw1.Click
         RefrPrnt(1)
     End Sub
     Private Sub cmdPrvw3_Click(sender As System.Object, e As System.EventArgs) Handles cmdPrvw3.Click

@@ -248,12 +248,12 @@ Partial Public Class OEUpdtSQT
         ActiForm()
     End Sub
     Private Sub cmdDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDel.Click
-        Dim script As Object
+        Dim answer As Object
 
         TabControl1.SelectedTab = TabPage1
         If AddMode = 0 Then
-            script = MsgBox("Are You Sure, Cancel this document ?", vbYesNo, "Question")
-            If script = vbYes Then
+            answer = MsgBox("Are You Sure, Cancel this document ?", vbYesNo, "Question")
+            If answer = vbYes Then
                 misErrors = 0
                 mErrMessage = ""
                 ' The document is marked cancelled, not deleted, in ictran, then gltran, then
