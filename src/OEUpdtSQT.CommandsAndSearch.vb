@@ -234,8 +234,6 @@ Partial Public Class OEUpdtSQT
             mFindQuery = mFindQuery & "order by a.vochdate desc,a.vochno desc "
         End If
 
-        dtFindHelpData = New DataTable("FindHelpData")
-
         dtFindHelpData = getdata(dsnCompType, dsnCompStr, mFindQuery)
 
         ' Binding to the view regenerates the columns, which is why they were cleared above.
@@ -316,7 +314,7 @@ Partial Public Class OEUpdtSQT
         With DataGridView1
             ' The first cell gets a serial number of the current row count plus one. For example,
             ' 3 rows give 4.
-            .Rows.Add(New Object() {Val(Val(DataGridView1.Rows.Count.ToString) + 1)})
+            .Rows.Add(New Object() {.Rows.Count + 1})
             ' New lines default to location "01".
             .Rows(.Rows.Count - 1).Cells("locacode").Value = "01"
         End With

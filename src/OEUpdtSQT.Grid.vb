@@ -1,9 +1,3 @@
-Imports CrystalDecisions.Shared
-Imports CrystalDecisions.CrystalReports.Engine
-Imports System.Data.SqlClient
-Imports System.Math
-
-
 Partial Public Class OEUpdtSQT
     Inherits System.Windows.Forms.Form
 
@@ -327,7 +321,6 @@ Partial Public Class OEUpdtSQT
         For RowsCount = 0 To dtable.Rows.Count - 1
             ' Lines with a null item code are skipped and never reach the grid.
             If Not IsDBNull(dtable.Rows(RowsCount)("itemcode")) Then
-                DescStr = ""
                 DescStr = IIf(IsDBNull(dtable.Rows(RowsCount)("itemdesc")), " ", dtable.Rows(RowsCount)("itemdesc"))
                 sval(0) = IIf(IsDBNull(dtable.Rows(RowsCount)("tranno")), 0, dtable.Rows(RowsCount)("tranno"))
                 sval(1) = IIf(IsDBNull(dtable.Rows(RowsCount)("locacode")), " ", dtable.Rows(RowsCount)("locacode"))

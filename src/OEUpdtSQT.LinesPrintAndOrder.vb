@@ -1,7 +1,3 @@
-Imports VB = Microsoft.VisualBasic
-Imports MySql.Data.MySqlClient
-Imports CrystalDecisions.CrystalReports.Engine
-Imports CrystalDecisions.Shared
 Partial Public Class OEUpdtSQT
     Inherits System.Windows.Forms.Form
 
@@ -199,7 +195,7 @@ Partial Public Class OEUpdtSQT
         strSQL += "where isnull(a.iscancel,0)<=0 and isnull(b.iscancel,0)<=0 "
         strSQL += "and a.brancode=" & sBranCode & " and a.vochtype='" & Replace(vochtype.Text, "'", "''") & "' "
         strSQL += "and a.vochno='" & Replace(vochno.Text, "'", "''") & "' "
-        Dim RptDset As New DataTable("RptTable")
+        Dim RptDset As DataTable
 
         RptDset = getdata(dsnCompType, dsnCompStr, strSQL, sCompName & "", sCompaddr & "", sComptelno & "", sCompemailid & "", sCompgstno & "", sCompntnno & "")
         ' The cursor is restored before the message so the form is not left showing a busy cursor.
@@ -254,32 +250,26 @@ Partial Public Class OEUpdtSQT
         ' The sales order module opens only in browse mode, AddMode 0 or less, so an unsaved
         ' quotation is never linked.
         If AddMode > 0 Then Exit Sub
-        Dim loaded As Boolean = False
-        Dim Cbtn As Object
         Dim mcallfrm As String
         Dim mOB As String = ""
         Dim mcodeN As Integer = 0
-        Dim mRet As String
         mcallfrm = "MODOEUPDTSOR"
-        Cbtn = New Object
         mstrPass = ""
         mstrPass = mstrPass & "<CTYPE>" & dsnCompType & "</CTYPE>"
         mstrPass = mstrPass & "<CSTR>" & dsnCompStr & "</CSTR>"
         mstrPass = mstrPass & "<CID>" & sCompCode & "</CID>"
         ' The branch sent to the sales order form is always 1, whatever sBranCode holds here.
-        mstrPass = mstrPass & "<BID>" & "1" & "</BID>"
+        mstrPass = mstrPass & "<BID>1</BID>"
         mstrPass = mstrPass & "<UID>" & sUserId & "</UID>"
-        mstrPass = mstrPass & "<MDES>" & "Sales Order" & "</MDES>"
-        mstrPass = mstrPass & "<FPAR>" & "" & "</FPAR>"
+        mstrPass = mstrPass & "<MDES>Sales Order</MDES>"
+        mstrPass = mstrPass & "<FPAR></FPAR>"
         mstrPass = mstrPass & "<YID>" & sYearId & "</YID>"
         mstrPass = mstrPass & "<ACCESS>" & sAccess & "</ACCESS>"
 
         mstrPass = mstrPass & "<LINKBRAN>1</LINKBRAN>"
         ' LINKDOC joins voucher type and number with no separator.
         mstrPass = mstrPass & "<LINKDOC>" & vochtype.Text & vochno.Text & "</LINKDOC>"
-        mOB = ""
-        mcodeN = 0
-        mRet = ExecDLL(mcallfrm, mstrPass, "FORM")
+        ExecDLL(mcallfrm, mstrPass, "FORM")
         If mcodeN > 0 Then
             sLoginOk = False
             MsgBox(mOB)

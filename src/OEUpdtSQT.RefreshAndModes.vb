@@ -1,12 +1,9 @@
-Imports MySql.Data.MySqlClient
 Partial Public Class OEUpdtSQT
     Inherits System.Windows.Forms.Form
 
     Private Sub RefrForm()
         Dim tb As DataTable
-        Dim mnpterms As String
         Dim tb1 As DataTable
-        Dim varr() As String
 
         ' Fields are cleared and reloaded in view mode and for a new record. When editing an
         ' existing record (AddMode 1, CurRec above zero), this block is skipped so typed values
@@ -44,9 +41,7 @@ Partial Public Class OEUpdtSQT
                 If AddMode = 1 Then
                     vochno.Text = "**NEW**"
                     vochdate.Value = mCurrDate
-                    mnpterms = ""
-                    mnpterms = getitem(dsnCompType, dsnCompStr, "select isnull(sqtterms,'') as sqtterms from adsetup ")
-                    spterms.Text = mnpterms
+                    spterms.Text = getitem(dsnCompType, dsnCompStr, "select isnull(sqtterms,'') as sqtterms from adsetup ")
                 End If
             Else
                 ' Type and number have single quotes doubled before they go into the SQL text.
@@ -58,7 +53,7 @@ Partial Public Class OEUpdtSQT
                     ' cancelled label, which ButtRefr then uses to block edit, cancel and print.
                     isCancel.Visible = IIf(IsDBNull(tb1.Rows(0).Item("iscancel")) = True, False, IIf(tb1.Rows(0).Item("iscancel") <= 0, False, True))
                     vochno.Text = IIf(IsDBNull(tb1.Rows(0).Item("vochno")) = True, "", tb1.Rows(0).Item("vochno"))
-                    vochdate.Value = Format(tb1.Rows(0).Item("vochdate"), sDtFormatMMM).ToString
+                    vochdate.Value = Format(tb1.Rows(0).Item("vochdate"), sDtFormatMMM)
                     corrcode.Text = IIf(IsDBNull(tb1.Rows(0).Item("corrcode")) = True, "", tb1.Rows(0).Item("corrcode"))
                     ' Null columns are skipped rather than assigned. The clearing above is what
                     ' leaves those fields blank.
@@ -132,8 +127,6 @@ Partial Public Class OEUpdtSQT
     End Sub
 
     Private Sub ActiForm()
-        Dim ua As System.Drawing.Color
-
         TabControl1.SelectedTab = TabPage1
         vochdate.Enabled = True
         ' Anything below 1 is view mode, so fields are read-only and the lookup and row buttons

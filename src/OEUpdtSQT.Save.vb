@@ -3,22 +3,13 @@ Option Explicit On
 Imports System.Windows.Forms
 Imports System.Drawing
 
-Imports CrystalDecisions.CrystalReports.Engine
-Imports System.Data.OleDb
-Imports System.Runtime.InteropServices
-Imports MySql.Data.MySqlClient
-Imports VB = Microsoft.VisualBasic
-
-
 Partial Public Class OEUpdtSQT
     Inherits System.Windows.Forms.Form
 
 #Region "SaveCode - CommandButtons"
     Private Sub cmdsav_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSav.Click
         'In this section we have to write the code for saving the record, may be records in more than one table as per the design.
-        Dim tSlNo As Integer
-        tSlNo = 0
-        For I As Integer = tSlNo To Me.DataGridView1.Rows.Count - 1
+        For I As Integer = 0 To Me.DataGridView1.Rows.Count - 1
             Me.DataGridView1.Rows(I).Cells("amount").Value = System.Math.Round(Val(DataGridView1.Rows(I).Cells("qty").Value) * Val(Me.DataGridView1.Rows(I).Cells("rate").Value), 2)
             If Val(Me.DataGridView1.Rows(I).Cells("discpct").Value) <= 0 Then
             Else
@@ -53,15 +44,12 @@ Partial Public Class OEUpdtSQT
 
         Dim FinPref As String
         Dim FinVochNo As Double
-        Dim finvochstr As String
         FinPref = ""
         FinVochNo = 0
-        finvochstr = ""
         If Len(Trim(vochno.Text)) <= 0 Or vochno.Text = "**NEW**" Then
             FinPref = Format(vochdate.Value, "yyMM")
             FinVochNo = GLGetNextDocNo(vochtype.Text, "glmast", FinPref)
-            finvochstr = Trim(FinPref) & Format(FinVochNo, "0000")
-            vochno.Text = Trim(finvochstr)
+            vochno.Text = Trim(FinPref) & Format(FinVochNo, "0000")
         End If
 
         mQuery = "brancode=" & sBranCode & " and vochtype='" & Trim(vochtype.Text) & "' "
@@ -87,7 +75,7 @@ Partial Public Class OEUpdtSQT
         'Insert / alteration
         If Len(Trim(mErrMessage)) <= 0 Then
             mQuery = "Update glmast Set "
-            mQuery = mQuery & "vochdate='" & Format(vochdate.Value, sDtFmtSave).ToString & "',"
+            mQuery = mQuery & "vochdate='" & Format(vochdate.Value, sDtFmtSave) & "',"
             mQuery = mQuery & "corrcode=@p0,"
             mQuery = mQuery & "prtyname=@p1,"
             mQuery = mQuery & "custname=@p1,"
@@ -100,7 +88,7 @@ Partial Public Class OEUpdtSQT
             mQuery = mQuery & "spterms=@p6,"
             mQuery = mQuery & "remarks=@p7,"
             mQuery = mQuery & "refno=@p8,"
-            mQuery = mQuery & "refdate='" & Format(vochdate.Value, sDtFmtSave).ToString & "',"
+            mQuery = mQuery & "refdate='" & Format(vochdate.Value, sDtFmtSave) & "',"
             mQuery = mQuery & "projcode=" & Val(projcode.Text) & ","
 
 
@@ -126,7 +114,6 @@ Partial Public Class OEUpdtSQT
         End If
 
         ' Detail entries updation
-        Dim FGTotal As Double = 0
         Dim J As Integer
 
         If Len(Trim(mErrMessage)) <= 0 Then 'This Loop is for Inserting the Grid values to ictran table
@@ -143,9 +130,7 @@ Partial Public Class OEUpdtSQT
 
                         mQuery = "Insert Into ictran(brancode,vochtype,vochno,tranno,iscancel) "
                         mQuery = mQuery & "Values(" & sBranCode & ",'" & vochtype.Text & "','" & vochno.Text & "',"
-                        mQuery = mQuery & ""
-
-                        mQuery = mQuery & "" & mtranno & ","
+                        mQuery = mQuery & mtranno & ","
                         mQuery = mQuery & "0)"
                         mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
                         If Len(Trim(mErrMessage)) > 0 Then
@@ -154,7 +139,7 @@ Partial Public Class OEUpdtSQT
                         End If
                     End If
                     mQuery = "update ictran set "
-                    mQuery = mQuery & "vochdate='" & Format(vochdate.Value, sDtFmtSave).ToString & "',"
+                    mQuery = mQuery & "vochdate='" & Format(vochdate.Value, sDtFmtSave) & "',"
 
                     If IsDBNull(DataGridView1.Rows(J).Cells("locacode").Value) Then
                         mQuery = mQuery & "locacode='01',"
@@ -226,23 +211,23 @@ Partial Public Class OEUpdtSQT
 
                     mQuery = mQuery & "commpct=0,"
                     mQuery = mQuery & "commamnt=0,"
-                    mQuery = mQuery & "vochtypeno=" & 22 & ","
+                    mQuery = mQuery & "vochtypeno=22,"
                     mQuery = mQuery & "drcrtype='C',"
-                    mQuery = mQuery & "drcrsign=" & -1 & ","
-                    mQuery = mQuery & "drqty=" & 0 & ","
+                    mQuery = mQuery & "drcrsign=-1,"
+                    mQuery = mQuery & "drqty=0,"
                     If IsDBNull(DataGridView1.Rows(J).Cells("qty").Value) Then
                         mQuery = mQuery & "crqty=0,"
                     Else
                         mQuery = mQuery & "crqty=" & Val(DataGridView1.Rows(J).Cells("qty").Value) & ","
                     End If
 
-                    mQuery = mQuery & "dramount=" & 0 & ","
+                    mQuery = mQuery & "dramount=0,"
                     If IsDBNull(DataGridView1.Rows(J).Cells("netamnt").Value) Then
                         mQuery = mQuery & "cramount=0,"
                     Else
                         mQuery = mQuery & "cramount=" & Val(DataGridView1.Rows(J).Cells("netamnt").Value) & ","
                     End If
-                    mQuery = mQuery & "stcktran=" & 0 & ","
+                    mQuery = mQuery & "stcktran=0,"
                     mQuery = mQuery & "calccost=1,"
 
                     If IsDBNull(DataGridView1.Rows(J).Cells("qty").Value) Then

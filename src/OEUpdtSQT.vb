@@ -1,4 +1,3 @@
-Imports CrystalDecisions.CrystalReports.Engine
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class OEUpdtSQT
     Inherits System.Windows.Forms.Form

@@ -1,11 +1,5 @@
 Option Explicit On
 
-Imports MySql.Data.MySqlClient
-Imports CrystalDecisions
-Imports CrystalDecisions.CrystalReports
-Imports CrystalDecisions.ReportSource
-Imports CrystalDecisions.Shared
-
 ''' <summary>
 ''' Report preview window; the viewer is configured on Load before CallReport runs.
 ''' </summary>
@@ -22,7 +16,7 @@ Public Class ShowCrystal
             Case Keys.Enter
                 ' Matches the exact runtime class name, so a control derived from these types
                 ' keeps its normal Enter handling.
-                Dim mTypeName As String = Me.ActiveControl.GetType().Name.Trim().ToString().ToUpper()
+                Dim mTypeName As String = Me.ActiveControl.GetType().Name.ToUpper()
                 If mTypeName = "MaskedTextBox".ToUpper Then
                     ' Enter becomes Tab to move to the next control; returning True keeps the
                     ' Enter from reaching the control itself.
